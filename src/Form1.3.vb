@@ -242,6 +242,104 @@ Partial Public Class Form1
 
     End Sub
 
+    'Чтение плана полета PLN построчно: заголовок плана и точки маршрута (Waypoint с индексом wp)
+    Sub Читаем_план_полета()
+        Dim sr As IO.StreamReader
+        Dim прочитанная_строка As String
+        Dim Координаты As String()
+
+        sr = New IO.StreamReader(PLN)
+        While sr.Peek() <> -1
+            прочитанная_строка = sr.ReadLine()
+
+            If InStr(прочитанная_строка, "<FPType>") Then FPType = xml_значение(прочитанная_строка, "FPType")
+            If InStr(прочитанная_строка, "<CruisingAlt>") Then CruisingAlt = Val(xml_значение(прочитанная_строка, "CruisingAlt"))
+            If InStr(прочитанная_строка, "<DepartureID>") Then DepartureID = xml_значение(прочитанная_строка, "DepartureID")
+            If InStr(прочитанная_строка, "<DestinationID>") Then DestinationID = xml_значение(прочитанная_строка, "DestinationID")
+            If InStr(прочитанная_строка, "<DepartureLLA>") Then
+                DepartureLLA = xml_значение(прочитанная_строка, "DepartureLLA")
+                Координаты = DepartureLLA.Split(",".ToCharArray)
+                Departure_широта = Координаты(0)
+                Departure_долгота = Координаты(1)
+            End If
+            If InStr(прочитанная_строка, "<DestinationLLA>") Then
+                DestinationLLA = xml_значение(прочитанная_строка, "DestinationLLA")
+                Координаты = DestinationLLA.Split(",".ToCharArray)
+                Destination_широта = Координаты(0)
+                Destination_долгота = Координаты(1)
+            End If
+            If InStr(прочитанная_строка, "<DepartureName>") Then DepartureName = xml_значение(прочитанная_строка, "DepartureName")
+            If InStr(прочитанная_строка, "<DestinationName>") Then DestinationName = xml_значение(прочитанная_строка, "DestinationName")
+            If InStr(прочитанная_строка, "<DeparturePosition>") Then Позиция = xml_значение(прочитанная_строка, "DeparturePosition")
+
+            'Точки маршрута: от тега <ATCWaypoint id="..."> до закрывающего
+            If InStr(прочитанная_строка, "<ATCWaypoint id=") Then Waypoint(wp) = прочитанная_строка.Split(Chr(34))(1)
+            If InStr(прочитанная_строка, "<ATCWaypointType>") Then ATCWaypointType(wp) = xml_значение(прочитанная_строка, "ATCWaypointType")
+            If InStr(прочитанная_строка, "<WorldPosition>") Then
+                WaypointPos(wp) = xml_значение(прочитанная_строка, "WorldPosition")
+                Координаты = WaypointPos(wp).Split(",".ToCharArray)
+                Waypoint_широта(wp) = Координаты(0)
+                Waypoint_долгота(wp) = Координаты(1)
+            End If
+            If InStr(прочитанная_строка, "</ATCWaypoint>") Then wp += 1
+        End While
+        sr.Close()
+
+        Направление_полета = Курс_на_точку(Departure_широта, Departure_долгота, Destination_широта, Destination_долгота)
+    End Sub
+
+    'Чтение полос аэропорта назначения из навигационной базы (ICAO,название,полоса,курс,ИЛС,длина,широта торца,долгота торца)
+    Sub Читаем_ARPT_RWY()
+        Dim sr As IO.StreamReader
+        Dim Поля As String()
+
+        DepartureAP = DepartureName
+        DestinationAP = DestinationName
+
+        If File.Exists(файл_NAV_DATA) Then
+            sr = New IO.StreamReader(файл_NAV_DATA)
+            While sr.Peek() <> -1
+                Поля = sr.ReadLine().Split(",".ToCharArray)
+                If Поля(0) = DepartureID Then DepartureAP = Поля(1)
+                If Поля(0) = DestinationID Then
+                    DestinationAP = Поля(1)
+                    номер_полосы(количество_полос) = Поля(2)
+                    курс_полосы(количество_полос) = Поля(3)
+                    частота_ИЛС_полосы(количество_полос) = Val(Поля(4))
+                    длина_полосы(количество_полос) = Val(Поля(5))
+                    Широта_торца_полосы(количество_полос) = Val(Поля(6))
+                    Долгота_торца_полосы(количество_полос) = Val(Поля(7))
+                    количество_полос += 1
+                End If
+            End While
+            sr.Close()
+        End If
+    End Sub
+
+    'Чтение приводных радиостанций (PPT_NDB.dat рядом с навигационной базой: широта,долгота,позывной,название,кГц) в 100 км от аэропорта назначения
+    Sub Читаем_PPT_NDB()
+        Dim sr As IO.StreamReader
+        Dim Поля As String()
+        Dim Файл_NDB As String
+
+        Количество_NDB = 0
+        If File.Exists(файл_NAV_DATA) = False Then Exit Sub
+        Файл_NDB = Path.GetDirectoryName(файл_NAV_DATA) & "\PPT_NDB.dat"
+        If File.Exists(Файл_NDB) = False Then Exit Sub
+
+        sr = New IO.StreamReader(Файл_NDB)
+        While sr.Peek() <> -1 And Количество_NDB <= 50
+            Поля = sr.ReadLine().Split(",".ToCharArray)
+            If Дистанция2(Поля(0), Поля(1), град_мин_сек_в_дес_дробь(Destination_широта), град_мин_сек_в_дес_дробь(Destination_долгота)) <= 100 Then
+                For i As Integer = 0 To 4
+                    NDB(Количество_NDB, i) = Поля(i)
+                Next
+                Количество_NDB += 1
+            End If
+        End While
+        sr.Close()
+    End Sub
+
     Sub Создаем_обратный_план(ByVal Эшелон As Integer)
         Dim Путь_к_обратному_плану As String
         ' Elements 0 to 50 allow at most 51 waypoints; one more puts the index out of range.
@@ -879,6 +977,52 @@ Partial Public Class Form1
 
         Return d
 
+    End Function
+
+    ''' <summary>
+    ''' Начальный курс по ортодромии от точки 1 к точке 2 в целых градусах 0-359, координаты в том же виде, что у Дистанция.
+    ''' </summary>
+    Public Function Курс_на_точку(ByVal широта1 As String, ByVal долгота1 As String, _
+    ByVal широта2 As String, ByVal долгота2 As String) As Integer
+        Dim φ1 As Double = градусы_в_радианы(град_мин_сек_в_дес_дробь(широта1))
+        Dim φ2 As Double = градусы_в_радианы(град_мин_сек_в_дес_дробь(широта2))
+        Dim dlon As Double = градусы_в_радианы(град_мин_сек_в_дес_дробь(долгота2) - град_мин_сек_в_дес_дробь(долгота1))
+        Dim курс As Double = радианы_в_градусы(Atan2(Sin(dlon) * Cos(φ2), Cos(φ1) * Sin(φ2) - Sin(φ1) * Cos(φ2) * Cos(dlon)))
+
+        Return CInt(курс + 360) Mod 360
+    End Function
+
+    'Дистанция (км) для координат в десятичных градусах, записанных строкой с точкой или запятой
+    Public Function Дистанция2(ByVal широта1 As String, ByVal долгота1 As String, _
+    ByVal широта2 As String, ByVal долгота2 As String) As Integer
+        Dim φ1 As Double = градусы_в_радианы(Val(широта1.Replace(",", ".")))
+        Dim φ2 As Double = градусы_в_радианы(Val(широта2.Replace(",", ".")))
+        Dim dlon As Double = градусы_в_радианы(Val(долгота2.Replace(",", ".")) - Val(долгота1.Replace(",", ".")))
+        Dim a As Double = Sin((φ2 - φ1) / 2) * Sin((φ2 - φ1) / 2) + Cos(φ1) * Cos(φ2) * Sin(dlon / 2) * Sin(dlon / 2)
+
+        Return 6371 * 2 * Atan2(Sqrt(a), Sqrt(1 - a))
+    End Function
+
+    'Широта точки, удаленной на дистанция (км) по ортодромии с начальным курсом курс (градусы)
+    Public Function широтa2(ByVal широта1 As Double, ByVal курс As Double, ByVal дистанция As Double) As Double
+        Dim δ As Double = дистанция / 6371
+        Dim φ1 As Double = градусы_в_радианы(широта1)
+
+        Return радианы_в_градусы(Asin(Sin(φ1) * Cos(δ) + Cos(φ1) * Sin(δ) * Cos(градусы_в_радианы(курс))))
+    End Function
+
+    'Долгота той же точки (широта2 - результат широтa2)
+    Public Function долготa2(ByVal долгота1 As Double, ByVal широта1 As Double, ByVal широта2 As Double, ByVal курс As Double, ByVal дистанция As Double) As Double
+        Dim δ As Double = дистанция / 6371
+        Dim φ1 As Double = градусы_в_радианы(широта1)
+        Dim φ2 As Double = градусы_в_радианы(широта2)
+
+        Return долгота1 + радианы_в_градусы(Atan2(Sin(градусы_в_радианы(курс)) * Sin(δ) * Cos(φ1), Cos(δ) - Sin(φ1) * Sin(φ2)))
+    End Function
+
+    'Разность долгот в масштабе широты (косинус средней широты), чтобы схема не искажалась вдали от экватора
+    Public Function Поправка_на_широту(ByVal разность_долгот As Double, ByVal широта1 As Double, ByVal широта2 As Double) As Double
+        Return разность_долгот * Cos(градусы_в_радианы((широта1 + широта2) / 2))
     End Function
 
 End Class

@@ -273,6 +273,69 @@ Partial Public Class Form1
         Image.Save(Appfolder & "\" & порядковый_номер_полосы & ".png")
     End Sub
 
+    ''' <summary>
+    ''' Карта плана полета: точки маршрута по смещениям от первой точки, как в схеме подхода, ширина 512 px.
+    ''' Номера точек те же, что в таблице страницы.
+    ''' </summary>
+    Sub создание_карты_схемы_плана_полета()
+        Dim X(wp), Y(wp) As Single
+        Dim minX, maxX, minY, maxY, maсштаб As Single
+        Dim Синий As New Pen(Color.Blue, 2)
+
+        For i = 0 To wp - 1
+            X(i) = Поправка_на_широту(Град_мин_сек_в_дес_дробь(Waypoint_долгота(i)) - Град_мин_сек_в_дес_дробь(Waypoint_долгота(0)), Град_мин_сек_в_дес_дробь(Waypoint_широта(i)), Град_мин_сек_в_дес_дробь(Waypoint_широта(0)))
+            Y(i) = Град_мин_сек_в_дес_дробь(Waypoint_широта(i)) - Град_мин_сек_в_дес_дробь(Waypoint_широта(0))
+            minX = Math.Min(minX, X(i))
+            maxX = Math.Max(maxX, X(i))
+            minY = Math.Min(minY, Y(i))
+            maxY = Math.Max(maxY, Y(i))
+        Next
+
+        'Больший из размахов занимает 400 px
+        maсштаб = 400 / Math.Max(Math.Max(maxX - minX, maxY - minY), 0.01)
+        Dim Image As Bitmap = New Bitmap(512, CInt((maxY - minY) * maсштаб + 100))
+        Гр = Graphics.FromImage(Image)
+        Гр.DrawRectangle(Pens.Black, 0, 0, 511, Image.Height - 1)
+
+        For i = 0 To wp - 1
+            X(i) = 56 + (X(i) - minX) * maсштаб
+            Y(i) = 60 + (maxY - Y(i)) * maсштаб
+            If i > 0 Then Гр.DrawLine(Синий, X(i - 1), Y(i - 1), X(i), Y(i))
+        Next
+        For i = 0 To wp - 1
+            Гр.FillEllipse(Brushes.Red, X(i) - 4, Y(i) - 4, 8, 8)
+            Гр.DrawEllipse(Pens.DarkRed, X(i) - 4, Y(i) - 4, 8, 8)
+            Гр.FillEllipse(Brushes.White, X(i) - 3, Y(i) - 3, 3, 3)
+            Табличка_Подпись_точки_план_полета(Гр, Format(i + 1 + Math.Min(i \ 9, 3), "00"), Waypoint(i), X(i), Y(i))
+        Next
+
+        Image.Save(Appfolder & "\0.png")
+    End Sub
+
+    ''' <summary>
+    ''' Полосы аэропорта назначения на компасе (218x218, как PictureBox1 в Выбор_полосы): каждая полоса через центр
+    ''' по своему курсу, номер у ее торца.
+    ''' </summary>
+    Sub Создание_картинки_полосы_на_компасе()
+        Dim Image As Bitmap = New Bitmap(218, 218)
+        Dim Полоса As New Pen(Color.DimGray, 6)
+        Dim Font As New Font("Courier", 9, FontStyle.Bold)
+        Dim X, Y As Single
+
+        Гр = Graphics.FromImage(Image)
+        Гр.DrawImage(My.Resources.Compas, 0, 0, 218, 218)
+        For i = 1 To количество_полос - 1
+            'Торец лежит против курса посадки
+            X = 109 - 80 * Math.Sin(градусы_в_радианы(CDbl(курс_полосы(i))))
+            Y = 109 + 80 * Math.Cos(градусы_в_радианы(CDbl(курс_полосы(i))))
+            Гр.DrawLine(Полоса, X, Y, 218 - X, 218 - Y)
+            Гр.DrawString(номер_полосы(i), Font, Brushes.Black, X - 12, Y - 7)
+        Next
+        Гр.DrawImage(My.Resources.Center, 101, 101, 16, 16)
+
+        Image.Save(Appfolder & "\Runways" & Номер & ".png")
+    End Sub
+
     Sub Табличка_Подпись_точки_план_полета(ByVal Гр As Graphics, ByVal Номер As String, ByVal Название As String, ByVal X As Decimal, ByVal Y As Decimal)
         Dim Прямоуг As New Rectangle(90, 45, 50, 20)
         ' The gradient is anchored to a fixed 20 px rectangle, not to the plate, so its shading

@@ -155,7 +155,7 @@ Partial Public Class Form1
 
 #Region "Move form"
     Dim newPoint As New System.Drawing.Point
-    Dim a, b As Integer
+    Dim offsetX, offsetY As Integer
 #End Region
 
     ''' <summary>
