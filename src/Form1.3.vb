@@ -7,6 +7,67 @@ Imports System.Math
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim Вес_для_расчета_числа_пассажиров As String = TextBox_Вес_для_расчета_числа_пассажиров.Text
+
+        'Распаковываем поставляемые файлы
+        Directory.CreateDirectory(Appfolder)
+        File.WriteAllBytes(Appfolder & "\ARPT_RWY.dat", My.Resources.ARPT_RWY)
+        File.WriteAllBytes(Appfolder & "\help.htm", My.Resources.help)
+        File.WriteAllBytes(Appfolder & "\help1.htm", My.Resources.help1)
+        File.WriteAllBytes(Appfolder & "\help2.png", My.Resources.help2)
+        File.WriteAllBytes(Appfolder & "\help3.png", My.Resources.help3)
+        File.WriteAllBytes(Appfolder & "\help4.png", My.Resources.help4)
+        File.WriteAllBytes(Appfolder & "\help5.png", My.Resources.help5)
+        File.WriteAllBytes(Appfolder & "\help6.png", My.Resources.help6)
+
+        'Читаем настройки (записи 1-9, как их пишет обновление_файла_конфига) или создаем файл с настройками по умолчанию
+        If File.Exists(файл_конфига) Then
+            FileOpen(1, файл_конфига, OpenMode.Random)
+            FileGet(1, LoadManager_path, 1)
+            FileGet(1, файл_NAV_DATA, 2)
+            FileGet(1, Расч_кол_топлива, 3)
+            FileGet(1, Вес_для_расчета_числа_пассажиров, 4)
+            FileGet(1, коммерческий_груз, 5)
+            FileGet(1, PLN, 6)
+            FileGet(1, simroot, 7)
+            FileGet(1, Путь_к_планам, 8)
+            FileGet(1, Больше_не_показывать_про_стоянку, 9)
+            FileClose(1)
+        Else
+            Dim Ключ_FSX As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Microsoft Games\Flight Simulator\10.0")
+            If Ключ_FSX IsNot Nothing Then simroot = Ключ_FSX.GetValue("AppPath", "")
+            файл_NAV_DATA = Appfolder & "\ARPT_RWY.dat"
+            LoadManager_path = simroot & "project tupolev\LMTu154 B\LMTu154.exe"
+            обновление_файла_конфига()
+        End If
+
+        TextBox_LM.Text = LoadManager_path
+        TextBox_NAV_DATA.Text = файл_NAV_DATA
+        TextBox_Simroot.Text = simroot
+        TextBox_путь_к_планам.Text = Путь_к_планам
+        TextBox_топливо.Text = Расч_кол_топлива
+        TextBox_Вес_для_расчета_числа_пассажиров.Text = Вес_для_расчета_числа_пассажиров
+        TextBox_коммерческий_груз.Text = коммерческий_груз
+        If PLN <> "" Then
+            PLN_без_пути = IO.Path.GetFileNameWithoutExtension(PLN)
+            Label_PLN.Text = PLN_без_пути
+        End If
+
+        'Справочник и контрольный лист в наколенном планшете симулятора
+        If Directory.Exists(simroot & "SimObjects\Airplanes\Tu-154B-2") Then
+            File.WriteAllBytes(simroot & "SimObjects\Airplanes\Tu-154B-2\tu154b2_ref.htm", My.Resources.tu154b2_ref)
+            Интеграция_в_планшет()
+        End If
+
+        обновление_диаграммы()
+        Создаем_Html()
+
+        WebBrowser1.Navigate(simroot & "SimObjects\Airplanes\Tu-154B-2\tu154b2_check.htm")
+        WebBrowser3.Navigate(Appfolder & "\help.htm")
+        WebBrowser4.Navigate(Appfolder & "\help1.htm")
+    End Sub
+
     Sub обновление_диаграммы()
         Dim size As New Size
         Dim point As New Point

@@ -376,8 +376,8 @@ Partial Public Class Form1
         OpenFileDialog3.FileName = "ARPT_RWY.dat"
 
         If OpenFileDialog3.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-        TextBox_LM.Text = OpenFileDialog3.FileName
-        LoadManager_path = OpenFileDialog3.FileName
+        TextBox_NAV_DATA.Text = OpenFileDialog3.FileName
+        файл_NAV_DATA = OpenFileDialog3.FileName
         Button_Сохранить.Enabled = True
     End Sub
 

@@ -16,6 +16,51 @@ Public Class ЗапускТесты
     End Sub
 
     <Fact>
+    Sub Запуск_пишет_страницу_и_заполняет_планшет_один_раз()
+        Dim Aircraft_cfg As String
+        Подготовить()
+        Записать_настройки("")
+        Aircraft_cfg = Sim & "SimObjects/Airplanes/Tu-154B-2/Aircraft.cfg"
+
+        Запустить().Dispose()
+        Assert.Contains("Здравствуйте", Страница())
+        Assert.Contains("kb_checklists=tu154b2_check" & Environment.NewLine & "kb_reference=tu154b2_ref", File.ReadAllText(Aircraft_cfg))
+        Assert.True(File.Exists(Sim & "SimObjects/Airplanes/Tu-154B-2/tu154b2_ref.htm"))
+        Assert.True(File.Exists(Appfolder & "/help.htm"))
+
+        File.SetLastWriteTime(Aircraft_cfg, New Date(2020, 1, 1))
+        Запустить().Dispose()
+        Assert.Equal(New Date(2020, 1, 1), File.GetLastWriteTime(Aircraft_cfg))
+    End Sub
+
+    <Fact>
+    Sub Настройки_сохраняются_и_сбрасываются()
+        Подготовить()
+        Записать_настройки("")
+        Using F = Запустить()
+            F.TabControl1.SelectedTab = F.TabPage3
+            F.TextBox_Вес_для_расчета_числа_пассажиров.Text = "60000"
+            F.Button_Сохранить.Enabled = True
+            F.Button_Сохранить.PerformClick()
+        End Using
+        Using F = Запустить()
+            Assert.Equal("60000", F.TextBox_Вес_для_расчета_числа_пассажиров.Text)
+            Assert.Equal(Sim, F.TextBox_Simroot.Text)
+            Assert.Equal(Корень & "/stubs/navdata/ARPT_RWY.dat", F.TextBox_NAV_DATA.Text)
+            F.TabControl1.SelectedTab = F.TabPage3
+            Когда_откроется_окно(Sub(Окно) Окно.Close())
+            F.Кнопка_Сброс_настроек.PerformClick()
+        End Using
+        Assert.False(File.Exists(Appfolder & "/FlightTabletTu154b2FSX.bin"))
+
+        Using F = Запустить()
+            Assert.Equal(Appfolder & "\ARPT_RWY.dat", F.TextBox_NAV_DATA.Text)
+            Assert.EndsWith("project tupolev\LMTu154 B\LMTu154.exe", F.TextBox_LM.Text)
+        End Using
+        Assert.True(File.Exists(Appfolder & "/FlightTabletTu154b2FSX.bin"))
+    End Sub
+
+    <Fact>
     Sub Окно_перетаскивается_за_свободную_поверхность()
         Dim Нажатие As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
         Подготовить()
