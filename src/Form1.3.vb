@@ -153,6 +153,45 @@ Partial Public Class Form1
 
     End Sub
 
+    Private Sub Button_расчитать_скорости_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_расчитать_скорости.Click
+        Dim Груз_в_багажнике As Integer
+        Dim Посадочный_вес As Double
+
+        коммерческий_груз = TextBox_коммерческий_груз.Text
+        Расч_кол_топлива = TextBox_топливо.Text
+
+        'Сначала пересчитываем число пассажиров и их багаж, затем весь груз раскладываем по семи багажникам (остаток - в первый)
+        общий_вес_груза_в_багажниках = коммерческий_груз
+        обновление_диаграммы()
+        общий_вес_груза_в_багажниках = CInt(TextBox_багаж_пассажиров.Text) + коммерческий_груз
+        Груз_в_багажнике = общий_вес_груза_в_багажниках \ 7
+        TextBox_багажник1.Text = Груз_в_багажнике + общий_вес_груза_в_багажниках Mod 7
+        TextBox_багажник2.Text = Груз_в_багажнике
+        TextBox_багажник3.Text = Груз_в_багажнике
+        TextBox_багажник4.Text = Груз_в_багажнике
+        TextBox_багажник5.Text = Груз_в_багажнике
+        TextBox_багажник6.Text = Груз_в_багажнике
+        TextBox_багажник7.Text = Груз_в_багажнике
+        обновление_диаграммы()
+
+        'Скорости растут как корень из веса: V1, Vr, V2 - 255, 275, 300 км/ч при 98000 кг (закрылки 28), Vref - 265 км/ч при 78000 кг (закрылки 45)
+        V1 = CInt(255 * Sqrt(вес_фактический / 98000))
+        Vr = CInt(275 * Sqrt(вес_фактический / 98000))
+        V2 = CInt(300 * Sqrt(вес_фактический / 98000))
+        Посадочный_вес = вес_фактический - CDbl(TextBox_топливо.Text) + CDbl(TextBox_остаток_топлива_при_посадке.Text)
+        Vref = CInt(265 * Sqrt(Посадочный_вес / 78000))
+
+        Кнопка_расчет_скоростей = True
+        обновление_файла_конфига()
+        Создаем_Html()
+
+        WebBrowser1.Navigate(simroot & "SimObjects\Airplanes\Tu-154B-2\tu154b2_check.htm")
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Process.Start(LoadManager_path)
+    End Sub
+
     ''' <summary>
     ''' Clearing Кнопка_расчет_скоростей makes Процедура_выбора_полосы show the runway dialog on its
     ''' next call. Cancel leaves everything as it was. The level check runs before the flight-rules
