@@ -50,7 +50,8 @@ Public Class ПодходТесты
             F.TabControl1.SelectedTab = F.TabPage1
             F.Button_расчитать_скорости.PerformClick()
             Assert.False(Окно_открылось_снова)
-            Assert.Equal(Текст.IndexOf("#link28L"), Страница().IndexOf("#link28L"))
+            Текст = Страница()
+            Assert.True(Текст.IndexOf("#link10R") < Текст.IndexOf("#link28L"))
             Assert.Equal(Точки, Точки_И21())
         End Using
     End Sub
