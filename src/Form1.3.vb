@@ -442,8 +442,9 @@ Partial Public Class Form1
 
     Sub Создаем_обратный_план(ByVal Эшелон As Integer)
         Dim Путь_к_обратному_плану As String
-        ' Elements 0 to 50 allow at most 51 waypoints; one more puts the index out of range.
-        Dim Массив_для_xml_создания_обратного_плна(50) As String
+        ' Elements 0 to 50 hold up to 51 waypoints, as many as Waypoint() holds; element 51 takes
+        ' the footer lines after the last one.
+        Dim Массив_для_xml_создания_обратного_плна(51) As String
         Dim FileStream As System.IO.StreamWriter
         Dim enc As System.Text.Encoding
         Dim sr As IO.StreamReader
@@ -822,12 +823,12 @@ Partial Public Class Form1
             Счетчик_интеграции = Номер_строки_перезаписи - 1
 
             Новый_PLN = PLN
-            ' InStr and Replace are case-sensitive and act on the whole path, folder names
-            ' included, so every "VFR" becomes "IFR". The lines are already in memory, so the old
-            ' file is deleted before the new one is written. Without "VFR" in the path the file is
-            ' overwritten in place.
+            ' InStr and Replace are case-sensitive; only the file name has "VFR" turned into "IFR",
+            ' so the new plan stays in the same folder. The lines are already in memory, so the old
+            ' file is deleted before the new one is written. Without "VFR" in the file name the file
+            ' is overwritten in place.
             If InStr(Новый_PLN, "VFR") Then
-                Новый_PLN = PLN.Replace("VFR", "IFR")
+                Новый_PLN = IO.Path.GetDirectoryName(PLN) & "\" & IO.Path.GetFileName(PLN).Replace("VFR", "IFR")
 
                 'Удаляем VFR план, т.к. не будет использоваться, а уже переписан в IFR
                 File.Delete(PLN)
@@ -893,7 +894,7 @@ Partial Public Class Form1
         End If
 
         Массив_градусы(0) = Массив_градусы(0).Remove(0, 1)             'Убираем в градусах первый символ
-        Массив_секунды(0) = Массив_секунды(0).Replace(".", ",")        'Разделителем секунд и долей секунд является "." (точка). В приводимом формате по запятой
+        Массив_секунды(0) = Массив_секунды(0).Replace(",", ".")        'Разделителем секунд и долей секунд является "." (точка): Val читает доли только после точки
 
 
         Возвращаемое_значение = CDec(Val(Массив_градусы(0))) + (CDec(Val(Массив_минуты(0))) / 60) + (CDec(Val(Массив_секунды(0))) / 3600)

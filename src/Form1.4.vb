@@ -27,12 +27,12 @@ Partial Public Class Form1
         A4p = широта_4th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1))
         If Третий_нужен Then
             A3 = долгота_3th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_долгота(wp - 1))
-            A3 = Поправка_на_широту(A3, широта_3th(порядковый_номер_полосы), широта_4th(порядковый_номер_полосы))
+            A3 = Поправка_на_широту(A3, широта_3th(порядковый_номер_полосы), Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1)))
             A3p = широта_3th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1))
         End If
         If Второй_нужен Then
             A2 = долгота_2th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_долгота(wp - 1))
-            A2 = Поправка_на_широту(A2, широта_2th(порядковый_номер_полосы), широта_3th(порядковый_номер_полосы))
+            A2 = Поправка_на_широту(A2, широта_2th(порядковый_номер_полосы), Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1)))
             A2p = широта_2th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1))
         End If
         A1 = долгота_1th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_долгота(wp - 1))
@@ -40,7 +40,7 @@ Partial Public Class Form1
         A1p = широта_1th(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1))
 
         A_TOD = долгота_TOD(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_долгота(wp - 1))
-        A_TOD = Поправка_на_широту(A_TOD, широта_TOD(порядковый_номер_полосы), широта_1th(порядковый_номер_полосы))
+        A_TOD = Поправка_на_широту(A_TOD, широта_TOD(порядковый_номер_полосы), Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1)))
         A_TODp = широта_TOD(порядковый_номер_полосы) - Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1))
 
         If Расстояние_больше Then
@@ -53,7 +53,7 @@ Partial Public Class Form1
         A33p = Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 2)) - Град_мин_сек_в_дес_дробь(Waypoint_широта(wp - 1))
 
         ' Bounds start at zero so the origin waypoint wp-1 always lies inside them. Points 2 and 3
-        ' stay zero when not needed, so they never move the bounds.
+        ' stay zero when not needed, so they never move the bounds. TOD counts in every bound.
         Dim min As Double = 0
         If A1 < min Then min = A1
         If A2 < min Then min = A2
@@ -81,6 +81,7 @@ Partial Public Class Form1
         If A3 >= max Then max = A3
         If A4 >= max Then max = A4
         If A33 >= max Then max = A33
+        If A_TOD >= max Then max = A_TOD
         If Расстояние_больше Then
             If A23 >= max Then max = A23
         End If
@@ -90,6 +91,7 @@ Partial Public Class Form1
         If A3p >= maxp Then maxp = A3p
         If A4p >= maxp Then maxp = A4p
         If A33p >= maxp Then maxp = A33p
+        If A_TODp >= maxp Then maxp = A_TODp
         If Расстояние_больше Then
             If A23p >= maxp Then maxp = A23p
         End If
@@ -99,14 +101,14 @@ Partial Public Class Form1
         Dim raznicaxp As Decimal = Math.Abs(maxp) + Math.Abs(minp)
 
         ' Spans over 4 degrees are replaced by the markers 1 and 2, which the branch below tests
-        ' to fall back to a centred origin (256) and a fixed yp of 300. A real span of exactly 1
-        ' takes the same path.
+        ' to fall back to a centred origin (256) and a fixed yp of 300; the horizontal marker
+        ' never wins the comparison. A real span of exactly 1 takes the same path.
         If raznicax > 4 Then raznicax = 1
         If raznicaxp > 4 Then raznicaxp = 2
         Dim maсштабx As Integer = 1
         Dim y0 As Integer = 100
         Dim yp As Integer = 0
-        If raznicax > raznicaxp Then
+        If raznicax > raznicaxp And raznicax <> 1 Then
             ' The wider horizontal span sets the scale so it covers about 350 px, e.g. a span of
             ' 0.7 gives 500 px per degree. The result is rounded to an Integer. raznicax is above
             ' zero here, so there is no division by zero.
@@ -271,6 +273,7 @@ Partial Public Class Form1
         ' One image per runway index, so a later call for the same index writes the same file
         ' name.
         Image.Save(Appfolder & "\" & порядковый_номер_полосы & ".png")
+        Синий.Dispose() : Серый.Dispose() : Гр.Dispose() : Image.Dispose()
     End Sub
 
     ''' <summary>
@@ -310,6 +313,7 @@ Partial Public Class Form1
         Next
 
         Image.Save(Appfolder & "\0.png")
+        Синий.Dispose() : Гр.Dispose() : Image.Dispose()
     End Sub
 
     ''' <summary>
@@ -334,6 +338,7 @@ Partial Public Class Form1
         Гр.DrawImage(My.Resources.Center, 101, 101, 16, 16)
 
         Image.Save(Appfolder & "\Runways" & Номер & ".png")
+        Полоса.Dispose() : Font.Dispose() : Гр.Dispose() : Image.Dispose()
     End Sub
 
     Sub Табличка_Подпись_точки_план_полета(ByVal Гр As Graphics, ByVal Номер As String, ByVal Название As String, ByVal X As Decimal, ByVal Y As Decimal)
@@ -352,6 +357,7 @@ Partial Public Class Form1
         Гр.FillRectangle(Закрашивание_таблички, X, Y, Длинна_строки, 15)
         Гр.DrawRectangle(Pens.Brown, X, Y, Длинна_строки, 15)
         Гр.DrawString(Номер & "." & Название, Font, Brushes.Black, X + 2, Y)
+        Закрашивание_таблички.Dispose() : Font.Dispose()
     End Sub
 
     Sub Табличка_Подпись_точки(ByVal Гр As Graphics, ByVal Название As String, ByVal X As Decimal, ByVal Y As Decimal)
@@ -368,6 +374,7 @@ Partial Public Class Form1
         Гр.FillRectangle(Закрашивание_таблички, X, Y, Длинна_строки, 15)
         Гр.DrawRectangle(Pens.Brown, X, Y, Длинна_строки, 15)
         Гр.DrawString(Название, Font, Brushes.Black, X + 2, Y)
+        Закрашивание_таблички.Dispose() : Font.Dispose()
     End Sub
 
 End Class

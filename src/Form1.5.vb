@@ -165,8 +165,8 @@ Partial Public Class Form1
             ' computed, so a beacon sited slightly off it still matches.
             If Дистанция2(CStr(широта_ДПРМ(порядковый_номер_полосы)), CStr(долгота_ДПРМ(порядковый_номер_полосы)), CStr(NDB(i, 0)), CStr(NDB(i, 1))) <= 1.2 Then 'расстояние между ДПРМ и NDB
                 ' A beacon frequency already seen is listed only once. строка1 holds the seen
-                ' frequencies, each followed by a space.
-                If InStr(строка1, NDB(i, 4) + " ") = 0 Then
+                ' frequencies, each followed by a space; the leading space keeps 850 apart from 1850.
+                If InStr(" " & строка1, " " & NDB(i, 4) + " ") = 0 Then
                     SW.WriteLine("(<b>" & NDB(i, 2) & "</b>) " & NDB(i, 4) & " кГц.    ")
                     строка1 = строка1 & NDB(i, 4) + " "
                 End If
@@ -179,7 +179,7 @@ Partial Public Class Form1
 
         For i As Integer = 0 To Количество_NDB - 1
             If Дистанция2(CStr(широта_БПРМ(порядковый_номер_полосы)), CStr(долгота_БПРМ(порядковый_номер_полосы)), CStr(NDB(i, 0)), CStr(NDB(i, 1))) <= 1.2 Then 'расстояние между БПРМ и NDB
-                If InStr(строка1, NDB(i, 4) + " ") = 0 Then
+                If InStr(" " & строка1, " " & NDB(i, 4) + " ") = 0 Then
                     SW.WriteLine("(<b>" & NDB(i, 2) & "</b>) " & NDB(i, 4) & " кГц.    ")
                     строка1 = строка1 & NDB(i, 4) + " "
                 End If

@@ -40,13 +40,19 @@ Public Class ЗапускТесты
         Using F = Запустить()
             F.TabControl1.SelectedTab = F.TabPage3
             F.TextBox_Вес_для_расчета_числа_пассажиров.Text = "60000"
-            F.Button_Сохранить.Enabled = True
+            File.Copy(Корень & "/stubs/navdata/ARPT_RWY.dat", Папка & "/ARPT_RWY.dat")
+            Когда_откроется_окно(Sub(Окно)
+                                     Окно.Controls.OfType(Of ComboBox)().First(Function(Поле) Поле.Text = "ARPT_RWY.dat").Text = Папка & "/ARPT_RWY.dat"
+                                     Нажать(Окно, "Open")
+                                 End Sub)
+            F.Кнопка_Изменить_NAVDATA.PerformClick()
             F.Button_Сохранить.PerformClick()
         End Using
         Using F = Запустить()
             Assert.Equal("60000", F.TextBox_Вес_для_расчета_числа_пассажиров.Text)
             Assert.Equal(Sim, F.TextBox_Simroot.Text)
-            Assert.Equal(Корень & "/stubs/navdata/ARPT_RWY.dat", F.TextBox_NAV_DATA.Text)
+            Assert.Equal(Папка & "/ARPT_RWY.dat", F.TextBox_NAV_DATA.Text)
+            Assert.Equal(Sim & "project tupolev\LMTu154 B\LMTu154.exe", F.TextBox_LM.Text)
             F.TabControl1.SelectedTab = F.TabPage3
             Когда_откроется_окно(Sub(Окно) Окно.Close())
             F.Кнопка_Сброс_настроек.PerformClick()

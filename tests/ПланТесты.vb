@@ -72,6 +72,27 @@ Public Class ПланТесты
         Assert.DoesNotContain("Эшелон полета ниже", Текст)
         Assert.DoesNotContain("слишком близко", Текст)
         Assert.DoesNotContain("Подход на полосу", Текст)
+
+        'Прямой план из двух точек ближе 180 км: предпоследней точки нет, называется аэропорт отправления
+        Записать_настройки(Записать_план("Direct.PLN", 35000, "UUEE 55.9728 37.4147", "UUDD 55.4088 37.9063"))
+        Запустить().Dispose()
+        Текст = Страница()
+        Assert.Contains("""UUEE""</b></font> находится слишком близко от аэропорта назначения. Чтобы подходы расчитались, эту точку необходимо удалить.", Текст)
+        Assert.DoesNotContain("Подход на полосу", Текст)
+    End Sub
+
+    <Fact>
+    Sub VFR_план_становится_IFR_в_той_же_папке()
+        Подготовить()
+        Directory.CreateDirectory(Sim & "VFR plans")
+        File.Copy(Планы & "VFR Sheremetyevo to Domodedovo.PLN", Sim & "VFR plans/VFR Sheremetyevo to Domodedovo.PLN")
+        Записать_настройки(Sim & "VFR plans/VFR Sheremetyevo to Domodedovo.PLN")
+        Using F = Запустить()
+            Когда_откроется_окно(Sub(Окно) Нажать(Окно, "Yes"))
+            F.Смена_типа_плана()
+        End Using
+        Assert.False(File.Exists(Sim & "VFR plans/VFR Sheremetyevo to Domodedovo.PLN"))
+        Assert.Contains("<FPType>IFR</FPType>", File.ReadAllText(Sim & "VFR plans/IFR Sheremetyevo to Domodedovo.PLN"))
     End Sub
 
     <Fact>
@@ -88,6 +109,18 @@ Public Class ПланТесты
         Dim Порядок = {"URMM", "LUNIS", "KOSTA", "VOLOG", "RATIN", "OKLAD", "UUEE"}.Select(Function(Точка) План.IndexOf("<ATCWaypoint id=""" & Точка & """>")).ToArray()
         Assert.True(Порядок(0) > 0)
         Assert.Equal(Порядок.OrderBy(Function(Место) Место), Порядок)
+
+        'Наибольший план, который читает программа: 51 точка
+        План = File.ReadAllText(Планы & "IFR Sheremetyevo to Mineralnye Vody.PLN")
+        Dim Блок = План.Substring(План.IndexOf("        <ATCWaypoint id=""OKLAD"">"), План.IndexOf("        <ATCWaypoint id=""RATIN"">") - План.IndexOf("        <ATCWaypoint id=""OKLAD"">"))
+        File.WriteAllText(Планы & "Long.PLN", План.Replace(Блок, String.Concat(Enumerable.Repeat(Блок, 45))))
+        Записать_настройки(Планы & "Long.PLN")
+        Using F = Запустить()
+            F.Создаем_обратный_план(33000)
+        End Using
+        План = File.ReadAllText(Планы & "IFR Mineralnye Vody to Sheremetyevo.PLN")
+        Assert.Equal(51, План.Split({"<ATCWaypoint id="}, StringSplitOptions.None).Length - 1)
+        Assert.EndsWith("</SimBase.Document>" & Environment.NewLine, План)
     End Sub
 
 End Class

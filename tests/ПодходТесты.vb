@@ -1,10 +1,5 @@
 Public Class ПодходТесты
 
-    Function ГМС(ByVal Градусы As Double, ByVal Буква As String) As String
-        Dim Минуты As Double = (Градусы - Math.Floor(Градусы)) * 60
-        Return Буква & Math.Floor(Градусы) & "° " & Math.Floor(Минуты) & "' " & Math.Round((Минуты - Math.Floor(Минуты)) * 60) & """"
-    End Function
-
     <Fact>
     Sub Точка_по_курсу_и_дистанции_лежит_на_них()
         Using F As New Form1
@@ -54,6 +49,21 @@ Public Class ПодходТесты
             Assert.True(Текст.IndexOf("#link10R") < Текст.IndexOf("#link28L"))
             Assert.Equal(Точки, Точки_И21())
         End Using
+    End Sub
+
+    <Fact>
+    Sub Схема_подхода_вмещает_TOD_и_точки_у_аэропорта()
+        'TOD за точкой DEPP, севернее всех точек: на схеме полосы 30 все шесть точек
+        Подготовить()
+        Записать_настройки(Записать_план("North.PLN", 38000, "DEPP 44.2600 43.9744", "WPTA 43.6522 44.2019", "URMM 44.2251 43.0819"))
+        Запустить().Dispose()
+        Assert.Equal(6, Точек_на_схеме(Appfolder & "\2.png"))
+
+        'Последний участок 500 км с востока, больше четырех градусов: TOD, 1-й и 4-й повороты и аэропорт на схеме, DEPP за краем
+        Подготовить()
+        Записать_настройки(Записать_план("East.PLN", 35000, "DEPP 44.8367 49.3327", "URMM 44.2251 43.0819"))
+        Запустить().Dispose()
+        Assert.Equal(4, Точек_на_схеме(Appfolder & "\2.png"))
     End Sub
 
 End Class
