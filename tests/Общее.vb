@@ -75,6 +75,14 @@ Module Общее
         Return Планы & Имя
     End Function
 
+    ''' <summary>Long.PLN: план в Mineralnye Vody, где точка OKLAD стоит Раз раз подряд.</summary>
+    Function План_с_повтором_OKLAD(ByVal Раз As Integer) As String
+        Dim План = File.ReadAllText(Планы & "IFR Sheremetyevo to Mineralnye Vody.PLN")
+        Dim Блок = План.Substring(План.IndexOf("        <ATCWaypoint id=""OKLAD"">"), План.IndexOf("        <ATCWaypoint id=""RATIN"">") - План.IndexOf("        <ATCWaypoint id=""OKLAD"">"))
+        File.WriteAllText(Планы & "Long.PLN", План.Replace(Блок, String.Concat(Enumerable.Repeat(Блок, Раз))))
+        Return Планы & "Long.PLN"
+    End Function
+
     ''' <summary>Число красных кружков точек на схеме (заливка Brushes.Red, обрывки меньше 10 пикселей не в счет), то есть точек, попавших на картинку.</summary>
     Function Точек_на_схеме(ByVal Файл As String) As Integer
         Dim Число As Integer

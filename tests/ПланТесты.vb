@@ -62,10 +62,7 @@ Public Class ПланТесты
         Assert.DoesNotContain("Подход на полосу", Текст)
 
         'Десять точек при тех же длинных последних участках
-        Dim План = File.ReadAllText(Планы & "IFR Sheremetyevo to Mineralnye Vody.PLN")
-        Dim Точка = План.Substring(План.IndexOf("        <ATCWaypoint id=""OKLAD"">"), План.IndexOf("        <ATCWaypoint id=""RATIN"">") - План.IndexOf("        <ATCWaypoint id=""OKLAD"">"))
-        File.WriteAllText(Планы & "Long.PLN", План.Replace(Точка, Точка & Точка & Точка & Точка))
-        Записать_настройки(Планы & "Long.PLN")
+        Записать_настройки(План_с_повтором_OKLAD(4))
         Запустить().Dispose()
         Текст = Страница()
         Assert.Contains("Количество ППМ больше 9-ти.", Текст)
@@ -111,10 +108,7 @@ Public Class ПланТесты
         Assert.Equal(Порядок.OrderBy(Function(Место) Место), Порядок)
 
         'Наибольший план, который читает программа: 51 точка
-        План = File.ReadAllText(Планы & "IFR Sheremetyevo to Mineralnye Vody.PLN")
-        Dim Блок = План.Substring(План.IndexOf("        <ATCWaypoint id=""OKLAD"">"), План.IndexOf("        <ATCWaypoint id=""RATIN"">") - План.IndexOf("        <ATCWaypoint id=""OKLAD"">"))
-        File.WriteAllText(Планы & "Long.PLN", План.Replace(Блок, String.Concat(Enumerable.Repeat(Блок, 45))))
-        Записать_настройки(Планы & "Long.PLN")
+        Записать_настройки(План_с_повтором_OKLAD(45))
         Using F = Запустить()
             F.Создаем_обратный_план(33000)
         End Using
