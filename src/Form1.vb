@@ -117,7 +117,7 @@ Partial Public Class Form1
     Dim wp As Integer = 0
     Dim порядковый_номер_полосы As Integer = 0
     Dim Порядковый_номер_ППМ As Integer = 1
-    Dim Cтартовый_Порядковый_номер_ППМ As Integer = 1
+    Dim Стартовый_Порядковый_номер_ППМ As Integer = 1
     ''' <summary>
     ''' Upper bound 20 gives 21 slots per array; each latitude array pairs with the longitude array
     ''' of the same suffix.
