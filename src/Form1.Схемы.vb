@@ -105,70 +105,70 @@ Partial Public Class Form1
         ' never wins the comparison. A real span of exactly 1 takes the same path.
         If raznicax > 4 Then raznicax = 1
         If raznicaxp > 4 Then raznicaxp = 2
-        Dim maсштабx As Integer = 1
+        Dim масштабx As Integer = 1
         Dim y0 As Integer = 100
         Dim yp As Integer = 0
         If raznicax > raznicaxp And raznicax <> 1 Then
             ' The wider horizontal span sets the scale so it covers about 350 px, e.g. a span of
             ' 0.7 gives 500 px per degree. The result is rounded to an Integer. raznicax is above
             ' zero here, so there is no division by zero.
-            maсштабx = 350 / raznicax
+            масштабx = 350 / raznicax
             ' When the negative offsets reach further than the positive ones, the origin moves
             ' right to 400 so they fit in the 512 px width.
             If Math.Abs(min) > Math.Abs(max) Then y0 = 400
             ' Puts the point with the largest latitude offset 40 px below the top edge, since its
             ' pixel y is yp - maxp * scale.
-            yp = maxp * maсштабx + 40
+            yp = maxp * масштабx + 40
         Else
-            maсштабx = 150
+            масштабx = 150
             If raznicax = 1 Then
                 y0 = 256
             Else
                 ' Fixed 150 px per degree, e.g. a span of 0.5 gives (550 - 75) / 2 = 237.
-                y0 = (550 - raznicax * maсштабx) / 2
+                y0 = (550 - raznicax * масштабx) / 2
             End If
             If raznicaxp = 2 Then
                 yp = 300
             Else
-                yp = maxp * maсштабx + 40
+                yp = maxp * масштабx + 40
             End If
         End If
 
         ' Width is fixed at 512 and height follows the vertical span, e.g. 0.6 * 150 + 100 = 190
         ' px. The border uses width - 1 and height - 1 so it stays inside the bitmap.
-        Dim Image As Bitmap = New Bitmap(512, CInt(raznicaxp * maсштабx + 100)) '  Создаем новый объект Bitmap
+        Dim Image As Bitmap = New Bitmap(512, CInt(raznicaxp * масштабx + 100)) '  Создаем новый объект Bitmap
         Гр = Graphics.FromImage(Image) '  Делаем возможным рисование на Bitmap       
-        Гр.DrawRectangle(Pens.Black, 0, 0, 511, raznicaxp * maсштабx + 99)
+        Гр.DrawRectangle(Pens.Black, 0, 0, 511, raznicaxp * масштабx + 99)
 
         Dim Синий As New Pen(Color.Blue, 2)
         Dim Серый As New Pen(Color.LightGray, 1)
 
         'приведение поворотной точки к координатам фигуры
-        A4 = y0 + A4 * maсштабx
+        A4 = y0 + A4 * масштабx
         ' From here the A values hold pixel positions, not degree offsets, so all bounds must be
         ' taken before this point. Screen y is yp minus the offset, so larger latitude offsets are
         ' drawn higher.
-        A4p = yp - A4p * maсштабx
+        A4p = yp - A4p * масштабx
         If Третий_нужен Then
-            A3 = y0 + A3 * maсштабx
-            A3p = yp - A3p * maсштабx
+            A3 = y0 + A3 * масштабx
+            A3p = yp - A3p * масштабx
         End If
         If Второй_нужен Then
-            A2 = y0 + A2 * maсштабx
-            A2p = yp - A2p * maсштабx
+            A2 = y0 + A2 * масштабx
+            A2p = yp - A2p * масштабx
         End If
-        A1 = y0 + A1 * maсштабx
-        A1p = yp - A1p * maсштабx
+        A1 = y0 + A1 * масштабx
+        A1p = yp - A1p * масштабx
 
-        A_TOD = y0 + A_TOD * maсштабx
-        A_TODp = yp - A_TODp * maсштабx
+        A_TOD = y0 + A_TOD * масштабx
+        A_TODp = yp - A_TODp * масштабx
         If Расстояние_больше Then
-            A23 = y0 + A23 * maсштабx
-            A23p = yp - A23p * maсштабx
+            A23 = y0 + A23 * масштабx
+            A23p = yp - A23p * масштабx
         End If
 
-        A33 = y0 + A33 * maсштабx
-        A33p = yp - A33p * maсштабx
+        A33 = y0 + A33 * масштабx
+        A33p = yp - A33p * масштабx
 
         'рисование фигуры
         Dim x0 As Decimal = y0
@@ -282,7 +282,7 @@ Partial Public Class Form1
     ''' </summary>
     Sub создание_карты_схемы_плана_полета()
         Dim X(wp), Y(wp) As Single
-        Dim minX, maxX, minY, maxY, maсштаб As Single
+        Dim minX, maxX, minY, maxY, масштаб As Single
         Dim Синий As New Pen(Color.Blue, 2)
 
         For i = 0 To wp - 1
@@ -295,14 +295,14 @@ Partial Public Class Form1
         Next
 
         'Больший из размахов занимает 400 px
-        maсштаб = 400 / Math.Max(Math.Max(maxX - minX, maxY - minY), 0.01)
-        Dim Image As Bitmap = New Bitmap(512, CInt((maxY - minY) * maсштаб + 100))
+        масштаб = 400 / Math.Max(Math.Max(maxX - minX, maxY - minY), 0.01)
+        Dim Image As Bitmap = New Bitmap(512, CInt((maxY - minY) * масштаб + 100))
         Гр = Graphics.FromImage(Image)
         Гр.DrawRectangle(Pens.Black, 0, 0, 511, Image.Height - 1)
 
         For i = 0 To wp - 1
-            X(i) = 56 + (X(i) - minX) * maсштаб
-            Y(i) = 60 + (maxY - Y(i)) * maсштаб
+            X(i) = 56 + (X(i) - minX) * масштаб
+            Y(i) = 60 + (maxY - Y(i)) * масштаб
             If i > 0 Then Гр.DrawLine(Синий, X(i - 1), Y(i - 1), X(i), Y(i))
         Next
         For i = 0 To wp - 1
