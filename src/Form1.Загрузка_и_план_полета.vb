@@ -1105,15 +1105,15 @@ Partial Public Class Form1
     End Function
 
     'Широта точки, удаленной на дистанция (км) по ортодромии с начальным курсом курс (градусы)
-    Public Function широтa2(ByVal широта1 As Double, ByVal курс As Double, ByVal дистанция As Double) As Double
+    Public Function широта2(ByVal широта1 As Double, ByVal курс As Double, ByVal дистанция As Double) As Double
         Dim δ As Double = дистанция / 6371
         Dim φ1 As Double = градусы_в_радианы(широта1)
 
         Return радианы_в_градусы(Asin(Sin(φ1) * Cos(δ) + Cos(φ1) * Sin(δ) * Cos(градусы_в_радианы(курс))))
     End Function
 
-    'Долгота той же точки (широта2 - результат широтa2)
-    Public Function долготa2(ByVal долгота1 As Double, ByVal широта1 As Double, ByVal широта2 As Double, ByVal курс As Double, ByVal дистанция As Double) As Double
+    'Долгота той же точки (широта2 - результат широта2)
+    Public Function долгота2(ByVal долгота1 As Double, ByVal широта1 As Double, ByVal широта2 As Double, ByVal курс As Double, ByVal дистанция As Double) As Double
         Dim δ As Double = дистанция / 6371
         Dim φ1 As Double = градусы_в_радианы(широта1)
         Dim φ2 As Double = градусы_в_радианы(широта2)

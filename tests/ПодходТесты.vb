@@ -3,8 +3,8 @@ Public Class ПодходТесты
     <Fact>
     Sub Точка_по_курсу_и_дистанции_лежит_на_них()
         Using F As New Form1
-            Dim Широта As Double = F.широтa2(55.5, 40, 100)
-            Dim Долгота As Double = F.долготa2(37.5, 55.5, Широта, 40, 100)
+            Dim Широта As Double = F.широта2(55.5, 40, 100)
+            Dim Долгота As Double = F.долгота2(37.5, 55.5, Широта, 40, 100)
             Assert.Equal(100, F.Дистанция2("55.5", "37,5", Широта.ToString(Globalization.CultureInfo.InvariantCulture), Долгота.ToString(New Globalization.CultureInfo("ru-RU"))))
             Assert.Equal(40, F.Курс_на_точку(ГМС(55.5, "N"), ГМС(37.5, "E"), ГМС(Широта, "N"), ГМС(Долгота, "E")))
             Assert.Equal(0.5, F.Поправка_на_широту(1, 59, 61), 6)
