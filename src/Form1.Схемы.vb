@@ -101,13 +101,13 @@ Partial Public Class Form1
         Dim raznicaxp As Decimal = Math.Abs(maxp) + Math.Abs(minp)
 
         ' Spans over 4 degrees are replaced by the markers 1 and 2, which the branch below tests
-        ' to fall back to a centred origin (256) and a fixed yp of 300; the horizontal marker
+        ' to fall back to a centred origin (256) and a fixed x0p of 300; the horizontal marker
         ' never wins the comparison. A real span of exactly 1 takes the same path.
         If raznicax > 4 Then raznicax = 1
         If raznicaxp > 4 Then raznicaxp = 2
         Dim масштабx As Integer = 1
-        Dim y0 As Integer = 100
-        Dim yp As Integer = 0
+        Dim x0 As Integer = 100
+        Dim x0p As Integer = 0
         If raznicax > raznicaxp And raznicax <> 1 Then
             ' The wider horizontal span sets the scale so it covers about 350 px, e.g. a span of
             ' 0.7 gives 500 px per degree. The result is rounded to an Integer. raznicax is above
@@ -115,22 +115,22 @@ Partial Public Class Form1
             масштабx = 350 / raznicax
             ' When the negative offsets reach further than the positive ones, the origin moves
             ' right to 400 so they fit in the 512 px width.
-            If Math.Abs(min) > Math.Abs(max) Then y0 = 400
+            If Math.Abs(min) > Math.Abs(max) Then x0 = 400
             ' Puts the point with the largest latitude offset 40 px below the top edge, since its
-            ' pixel y is yp - maxp * scale.
-            yp = maxp * масштабx + 40
+            ' pixel y is x0p - maxp * scale.
+            x0p = maxp * масштабx + 40
         Else
             масштабx = 150
             If raznicax = 1 Then
-                y0 = 256
+                x0 = 256
             Else
                 ' Fixed 150 px per degree, e.g. a span of 0.5 gives (550 - 75) / 2 = 237.
-                y0 = (550 - raznicax * масштабx) / 2
+                x0 = (550 - raznicax * масштабx) / 2
             End If
             If raznicaxp = 2 Then
-                yp = 300
+                x0p = 300
             Else
-                yp = maxp * масштабx + 40
+                x0p = maxp * масштабx + 40
             End If
         End If
 
@@ -144,35 +144,33 @@ Partial Public Class Form1
         Dim Серый As New Pen(Color.LightGray, 1)
 
         'приведение поворотной точки к координатам фигуры
-        A4 = y0 + A4 * масштабx
+        A4 = x0 + A4 * масштабx
         ' From here the A values hold pixel positions, not degree offsets, so all bounds must be
-        ' taken before this point. Screen y is yp minus the offset, so larger latitude offsets are
+        ' taken before this point. Screen y is x0p minus the offset, so larger latitude offsets are
         ' drawn higher.
-        A4p = yp - A4p * масштабx
+        A4p = x0p - A4p * масштабx
         If Третий_нужен Then
-            A3 = y0 + A3 * масштабx
-            A3p = yp - A3p * масштабx
+            A3 = x0 + A3 * масштабx
+            A3p = x0p - A3p * масштабx
         End If
         If Второй_нужен Then
-            A2 = y0 + A2 * масштабx
-            A2p = yp - A2p * масштабx
+            A2 = x0 + A2 * масштабx
+            A2p = x0p - A2p * масштабx
         End If
-        A1 = y0 + A1 * масштабx
-        A1p = yp - A1p * масштабx
+        A1 = x0 + A1 * масштабx
+        A1p = x0p - A1p * масштабx
 
-        A_TOD = y0 + A_TOD * масштабx
-        A_TODp = yp - A_TODp * масштабx
+        A_TOD = x0 + A_TOD * масштабx
+        A_TODp = x0p - A_TODp * масштабx
         If Расстояние_больше Then
-            A23 = y0 + A23 * масштабx
-            A23p = yp - A23p * масштабx
+            A23 = x0 + A23 * масштабx
+            A23p = x0p - A23p * масштабx
         End If
 
-        A33 = y0 + A33 * масштабx
-        A33p = yp - A33p * масштабx
+        A33 = x0 + A33 * масштабx
+        A33p = x0p - A33p * масштабx
 
         'рисование фигуры
-        Dim x0 As Decimal = y0
-        Dim x0p As Decimal = yp
 
         If Расстояние_больше Then
             Гр.DrawLine(Синий, A33, A33p, A1, A1p)
