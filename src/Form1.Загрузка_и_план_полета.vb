@@ -219,9 +219,6 @@ Partial Public Class Form1
         'Действия не произведены, если пользователь отменил выбор. 
         'Далее идет действие при обычном одном выбранном файле.
 
-        'Переменные
-        Dim прочитанная_строка As String
-
         'запоминаем имя выбранного плана
         PLN_без_пути = FileIO.FileSystem.GetName(OpenFileDialog2.FileName)
         PLN_без_пути = IO.Path.GetFileNameWithoutExtension(PLN_без_пути)   'и убираем расширение .PLN, чтобы сравнивать только с кодом аэропорта
@@ -257,8 +254,8 @@ Partial Public Class Form1
 
 
         Dim Текст_вопросов As String
-        Dim Эшелон, Эшелон_обратный_план As Integer
-        Dim Ответ_на_вопросы, Ответ_на_вопросы_эшелон As MsgBoxResult
+        Dim Эшелон As Integer
+        Dim Ответ_на_вопросы As MsgBoxResult
         Dim Нужен_новый_план As Boolean = True
 
         Папка_к_плану = IO.Path.GetDirectoryName(PLN)
@@ -332,7 +329,7 @@ Partial Public Class Form1
                 Создаем_Html()
             End If
 
-            Ответ_на_вопросы_эшелон = MsgBox("Для созданного плана полета назначена стартовая стоянка ""GATE 1"". Рекомендуется изменить стоянку, указав реальную. Для изменения стоянки нажмите кнопку ""GATE 1"".")
+            MsgBox("Для созданного плана полета назначена стартовая стоянка ""GATE 1"". Рекомендуется изменить стоянку, указав реальную. Для изменения стоянки нажмите кнопку ""GATE 1"".")
 
         End If
 
@@ -552,7 +549,6 @@ Partial Public Class Form1
             If Наличие_киллиста = True Then
                 Dim Encoding As System.Text.Encoding
                 Dim Камень As System.IO.StreamWriter
-                Dim прочитанная_строка_2 As String
                 Dim Счетчик, Счетчик_2 As Integer
                 ' Filling starts at index 1, so the file may have at most 3000 lines.
                 Dim Массив_для_интеграции(3000) As String
@@ -599,7 +595,6 @@ Partial Public Class Form1
 
     Sub копирование_стоянки()
         Dim Переменная_счетчик As Integer
-        Dim Всяко_разно_полетел_не_по_плановой_трассе As Boolean
 
         If Directory.Exists(Путь_к_планам) = True Then
             Directory.SetCurrentDirectory(Путь_к_планам)
@@ -621,7 +616,6 @@ Partial Public Class Form1
         Dim Название_плана As String
         Dim Файл_для_перезаписи As System.IO.StreamWriter
         Dim Кодировка As System.Text.Encoding
-        Dim Исходная_строка_в_файле As String
         Dim Номер_строки_перезаписи As Integer
         Dim о_как_на_этой_траектории As String
         Название_плана = FileIO.FileSystem.GetName(OpenFileDialog2.FileName)
@@ -646,7 +640,6 @@ Partial Public Class Form1
 
         Dim Массив_для_интеграции_стоянки(500) As String
         Dim Счетчик_интеграции As Integer
-        Dim Целое_число_счетчика As Integer
         'Считываем строки текущего плана
         Номер_строки_перезаписи = 1
         ' Every line of the current plan containing "<DeparturePosition>" is replaced at a fixed
@@ -733,11 +726,9 @@ Partial Public Class Form1
             ' копирование_стоянки and Смена_типа_плана.
             Dim Массив_для_интеграции_стоянки(500) As String
             Dim Счетчик_интеграции As Integer
-            Dim Целое_число_счетчика As Integer
             'Считываем строки выбранного плана
             Номер_строки_перезаписи = 1
             Dim sr As IO.StreamReader
-            Dim прочитанная_строка As String
             sr = New IO.StreamReader(PLN)
             While sr.Peek() <> -1
                 Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = sr.ReadLine()
@@ -801,13 +792,11 @@ Partial Public Class Form1
             Dim Номер_строки_перезаписи As Integer
             Dim Массив_для_интеграции_стоянки(500) As String
             Dim Счетчик_интеграции As Integer
-            Dim Целое_число_счетчика As Integer
             Dim Новый_PLN As String
 
             'Считываем строки выбранного плана
             Номер_строки_перезаписи = 1
             Dim sr As IO.StreamReader
-            Dim прочитанная_строка As String
             sr = New IO.StreamReader(PLN)
             While sr.Peek() <> -1
                 Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = sr.ReadLine()
@@ -875,7 +864,6 @@ Partial Public Class Form1
         Dim Массив_градусы As String()
         Dim Массив_минуты As String()
         Dim Массив_секунды As String()
-        Dim Массив_доли_секунды As String()
         Dim Разделитель_в_некоторых_строках_ As String = "°"
         Dim Отрицательное_значение As Boolean
         Dim Возвращаемое_значение As Double
@@ -945,7 +933,6 @@ Partial Public Class Form1
         Dim Возвращаемое_значение As String = ""
         Dim Целое_число As Integer
         Dim Доли_градуса As Double
-        Dim Доли_в_целом_числе As String = ""
         Dim Возвращаемое_значение_без_точек As String
         Dim Восполнение_в_Целом_виде As String = ""
         Dim Доли_в_Целом_виде As String = ""
@@ -986,7 +973,6 @@ Partial Public Class Form1
         Dim Возвращаемое_значение As String = ""
         Dim Целое_число As Integer
         Dim Доли_градуса As Double
-        Dim Доли_в_целом_числе As String = ""
         Dim Возвращаемое_значение_без_точек As String
         Dim Восполнение_в_Целом_виде As String = ""
         Dim Доли_в_Целом_виде As String = ""
