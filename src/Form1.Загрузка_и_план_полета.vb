@@ -548,7 +548,7 @@ Partial Public Class Form1
 
             If Наличие_киллиста = True Then
                 Dim Encoding As System.Text.Encoding
-                Dim Камень As System.IO.StreamWriter
+                Dim Файл_для_перезаписи As System.IO.StreamWriter
                 Dim Счетчик, Счетчик_2 As Integer
                 ' Filling starts at index 1, so the file may have at most 3000 lines.
                 Dim Массив_для_интеграции(3000) As String
@@ -582,13 +582,13 @@ Partial Public Class Form1
                 File.SetAttributes(simroot & "SimObjects\Airplanes\Tu-154B-2\Aircraft.cfg", FileAttributes.Normal) 'Скидываем атрибуты
 
                 'Все перезаписываем в файл
-                Камень = New System.IO.StreamWriter(simroot & "SimObjects\Airplanes\Tu-154B-2\Aircraft.cfg", False, Encoding)
+                Файл_для_перезаписи = New System.IO.StreamWriter(simroot & "SimObjects\Airplanes\Tu-154B-2\Aircraft.cfg", False, Encoding)
 
                 For Счетчик = 1 To Счетчик_2
-                    Камень.WriteLine(Массив_для_интеграции(Счетчик))
+                    Файл_для_перезаписи.WriteLine(Массив_для_интеграции(Счетчик))
                 Next
 
-                Камень.Close()  'И закрываем
+                Файл_для_перезаписи.Close()  'И закрываем
             End If
         End If
     End Sub
@@ -617,12 +617,12 @@ Partial Public Class Form1
         Dim Файл_для_перезаписи As System.IO.StreamWriter
         Dim Кодировка As System.Text.Encoding
         Dim Номер_строки_перезаписи As Integer
-        Dim о_как_на_этой_траектории As String
+        Dim Стоянка_из_плана As String
         Название_плана = FileIO.FileSystem.GetName(OpenFileDialog2.FileName)
 
         Dim sr As IO.StreamReader
         Dim прочитанная_строка As String
-        о_как_на_этой_траектории = "GATE1" 'Начальное значение по умолчанию, если стоянка не включена в выбранный план.
+        Стоянка_из_плана = "GATE1" 'Начальное значение по умолчанию, если стоянка не включена в выбранный план.
         ' Название_плана holds only a file name, so it is looked up relative to the current
         ' directory. That directory was set to Путь_к_планам above only if the folder exists. If
         ' the file is not found, the default stays.
@@ -632,7 +632,7 @@ Partial Public Class Form1
                 прочитанная_строка = sr.ReadLine()
                 ' If several lines match, the last one wins.
                 If InStr(прочитанная_строка, "<DeparturePosition>") Then
-                    о_как_на_этой_траектории = xml_значение(прочитанная_строка, "DeparturePosition")
+                    Стоянка_из_плана = xml_значение(прочитанная_строка, "DeparturePosition")
                 End If
             End While
             sr.Close()
@@ -651,7 +651,7 @@ Partial Public Class Form1
 
             'Заменяем стоянку на стоянку из выбранного плана.
             If InStr(Массив_для_интеграции_стоянки(Номер_строки_перезаписи), "<DeparturePosition>") Then
-                Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = "        <DeparturePosition>" & о_как_на_этой_траектории & "</DeparturePosition>"
+                Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = "        <DeparturePosition>" & Стоянка_из_плана & "</DeparturePosition>"
             End If
 
             Номер_строки_перезаписи += 1
@@ -668,7 +668,7 @@ Partial Public Class Form1
         Next
         Файл_для_перезаписи.Close()
 
-        Кнопка_стоянка.Text = о_как_на_этой_траектории
+        Кнопка_стоянка.Text = Стоянка_из_плана
 
     End Sub
 
@@ -724,17 +724,17 @@ Partial Public Class Form1
             Dim Номер_строки_перезаписи As Integer
             ' Indices 1 to 500 are used, so the plan may have at most 500 lines; the same holds in
             ' копирование_стоянки and Смена_типа_плана.
-            Dim Массив_для_интеграции_стоянки(500) As String
+            Dim Строки_плана(500) As String
             Dim Счетчик_интеграции As Integer
             'Считываем строки выбранного плана
             Номер_строки_перезаписи = 1
             Dim sr As IO.StreamReader
             sr = New IO.StreamReader(PLN)
             While sr.Peek() <> -1
-                Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = sr.ReadLine()
+                Строки_плана(Номер_строки_перезаписи) = sr.ReadLine()
 
-                If InStr(Массив_для_интеграции_стоянки(Номер_строки_перезаписи), "<CruisingAlt>") Then
-                    Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = "        <CruisingAlt>" & Эшелон & "</CruisingAlt>"
+                If InStr(Строки_плана(Номер_строки_перезаписи), "<CruisingAlt>") Then
+                    Строки_плана(Номер_строки_перезаписи) = "        <CruisingAlt>" & Эшелон & "</CruisingAlt>"
                 End If
 
                 Номер_строки_перезаписи += 1
@@ -748,7 +748,7 @@ Partial Public Class Form1
             Dim Файл_для_перезаписи As System.IO.StreamWriter
             Файл_для_перезаписи = New System.IO.StreamWriter(PLN, False, Кодировка)
             For Номер_строки_перезаписи = 1 To Счетчик_интеграции
-                Файл_для_перезаписи.WriteLine(Массив_для_интеграции_стоянки(Номер_строки_перезаписи))
+                Файл_для_перезаписи.WriteLine(Строки_плана(Номер_строки_перезаписи))
             Next
             Файл_для_перезаписи.Close()
 
@@ -790,7 +790,7 @@ Partial Public Class Form1
             'Перезаписываем файл плана (который в переменной PLN) с типом IFR
             'Номера строк
             Dim Номер_строки_перезаписи As Integer
-            Dim Массив_для_интеграции_стоянки(500) As String
+            Dim Строки_плана(500) As String
             Dim Счетчик_интеграции As Integer
             Dim Новый_PLN As String
 
@@ -799,11 +799,11 @@ Partial Public Class Form1
             Dim sr As IO.StreamReader
             sr = New IO.StreamReader(PLN)
             While sr.Peek() <> -1
-                Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = sr.ReadLine()
+                Строки_плана(Номер_строки_перезаписи) = sr.ReadLine()
 
 
-                If InStr(Массив_для_интеграции_стоянки(Номер_строки_перезаписи), "<FPType>") Then
-                    Массив_для_интеграции_стоянки(Номер_строки_перезаписи) = "        <FPType>IFR</FPType>"
+                If InStr(Строки_плана(Номер_строки_перезаписи), "<FPType>") Then
+                    Строки_плана(Номер_строки_перезаписи) = "        <FPType>IFR</FPType>"
                 End If
 
                 Номер_строки_перезаписи += 1
@@ -828,7 +828,7 @@ Partial Public Class Form1
             Dim Файл_для_перезаписи As System.IO.StreamWriter
             Файл_для_перезаписи = New System.IO.StreamWriter(Новый_PLN, False, Кодировка)
             For Номер_строки_перезаписи = 1 To Счетчик_интеграции
-                Файл_для_перезаписи.WriteLine(Массив_для_интеграции_стоянки(Номер_строки_перезаписи))
+                Файл_для_перезаписи.WriteLine(Строки_плана(Номер_строки_перезаписи))
             Next
             Файл_для_перезаписи.Close()
 
