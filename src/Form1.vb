@@ -139,7 +139,7 @@ Partial Public Class Form1
     Dim Третий_нужен As Boolean
     Dim Второй_нужен As Boolean
     Dim Расстояние_больше As Boolean
-    Dim Эшелон_слишком_мал As Boolean
+    Dim Подходы_не_рассчитываются As Boolean
     Dim Больше_не_показывать_про_стоянку As Boolean
     Dim Записать_в_память_И21 As Boolean
     Dim Полос_меньше_трех As Boolean

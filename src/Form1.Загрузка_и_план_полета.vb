@@ -230,7 +230,7 @@ Partial Public Class Form1
         Создаем_Html()
 
         'Проверка на возможность лететь выбранным эшелоном
-        Эшелон_слишком_мал = False
+        Подходы_не_рассчитываются = False
         If CruisingAlt < 30000 Then
             Смена_эшелона()
         End If
@@ -701,7 +701,7 @@ Partial Public Class Form1
 
         ' Yes rewrites every <CruisingAlt> line of PLN. A direction of 180 or less gives 33000
         ' (route under 650) or 36000, otherwise 35000 or 38000. No keeps the level and sets
-        ' Эшелон_слишком_мал before the page is rebuilt; in this file the flag is cleared only
+        ' Подходы_не_рассчитываются before the page is rebuilt; in this file the flag is cleared only
         ' when a plan is picked with Button3.
         If Ответ_на_вопросы = Windows.Forms.DialogResult.Yes Then
             Эшелон = 0
@@ -756,7 +756,7 @@ Partial Public Class Form1
 
         ElseIf Ответ_на_вопросы = Windows.Forms.DialogResult.No Then
 
-            Эшелон_слишком_мал = True               'отключаем на взлете разворот за точку взлета
+            Подходы_не_рассчитываются = True               'отключаем на взлете разворот за точку взлета
 
 
             Создаем_Html()      'перезаписываем htm файл для удаления первых двух точек и строки на первое ППМ

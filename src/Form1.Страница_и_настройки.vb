@@ -196,7 +196,7 @@ Partial Public Class Form1
             writer.WriteLine("<td><strong>Длина, м</strong></td>")
             writer.WriteLine("</tr>")
 
-            Эшелон_слишком_мал = False
+            Подходы_не_рассчитываются = False
 
             ' This needs at least two waypoints, since it reads indices wp - 2 and wp - 1.
             Dim Расстояние_от_последнего_ППМ_до_Аэропорта_назначения As Integer = Дистанция(Waypoint_широта(wp - 2), Waypoint_долгота(wp - 2), Waypoint_широта(wp - 1), Waypoint_долгота(wp - 1))
@@ -278,19 +278,19 @@ Partial Public Class Form1
             End If
 
             If CruisingAlt < 30000 Then
-                Эшелон_слишком_мал = True
+                Подходы_не_рассчитываются = True
                 writer.WriteLine("<br>Эшелон полета ниже 30000 футов.")
             End If
             If wp > 9 Then
-                Эшелон_слишком_мал = True
+                Подходы_не_рассчитываются = True
                 writer.WriteLine("<br>Количество ППМ больше 9-ти.")
             End If
             If Расстояние_от_последнего_ППМ_до_Аэропорта_назначения < 70 Then
-                Эшелон_слишком_мал = True
+                Подходы_не_рассчитываются = True
                 writer.WriteLine("<br>Точка маршрута <font color = red><b>""" & Waypoint(wp - 2) & """</b></font> находится слишком близко от аэропорта назначения. Чтобы подходы расчитались, эту точку необходимо удалить.")
             End If
             If Расстояние_от_предпоследнего_ППМ_до_Аэропорта_назначения < 180 Then
-                Эшелон_слишком_мал = True
+                Подходы_не_рассчитываются = True
                 writer.WriteLine("<br>Точка маршрута <font color = red><b>""" & Waypoint(Math.Max(wp - 3, 0)) & """</b></font> находится слишком близко от аэропорта назначения. Чтобы подходы расчитались, эту точку необходимо удалить.")
             End If
 
@@ -298,8 +298,7 @@ Partial Public Class Form1
             ' The page is closed before any approach is built.
             writer.Close()
 
-            ' The flag is set by any of the four conditions, not only by a low level.
-            If Эшелон_слишком_мал = True Then
+            If Подходы_не_рассчитываются = True Then
                 Exit Sub
             End If
 
