@@ -337,7 +337,7 @@ Partial Public Class Form1
 
 #End Region
 
-#Region "Настройка путей (программы, симулятора, к планам полета) обновление файла настроек (i21_config.ini)"
+#Region "Настройка путей (программы, симулятора, к планам полета) обновление файла настроек (FlightTabletTu154b2FSX.bin)"
 
 
     Private Sub Кнопка_Изменить_LoadManager_path_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Кнопка_Изменить_LoadManager.Click
